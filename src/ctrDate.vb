@@ -503,8 +503,8 @@ ColorToday:
 
     Private Sub ctrDate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.TextChanged
         If Not bInternal Then
-            txtDate.Text = Text
             bInternal = True
+            txtDate.Text = Text
         End If
     End Sub
 
