@@ -199,7 +199,7 @@ Public Class ctrDate
     Private Function getDaysInMonth(ByVal mnth As Long, ByVal strDate As String) As Long
         ' Month 13 has 5 days, or 6 when isLeap holds. Every other month has 30.
         If mnth = 13 Then
-            If isLeap(objDateConv.ConvertGreg2Eth(strDate)) Then
+            If isLeap(strDate) Then
                 getDaysInMonth = 6
             Else
                 getDaysInMonth = 5
@@ -338,8 +338,8 @@ ColorToday:
     End Sub
 
     Private Sub setMonthAndYear(ByVal strDate As String)
-        cmbmonthsamh.SelectedIndex = getMonthPart(strDate) - 1
         lblYear.Text = getYearPart(strDate)
+        cmbmonthsamh.SelectedIndex = getMonthPart(strDate) - 1
     End Sub
     Private Sub setToday()
         Dim strToday As String
@@ -486,16 +486,16 @@ ColorToday:
             ' The grid is always Ethiopian, so a Gregorian text is converted before filling.
             If m_bGregMode Then
                 strDate = objDateConv.ConvertGreg2Eth(txtDate.Text)
-                fillDays(strDate)
                 setMonthAndYear(strDate)
+                fillDays(strDate)
             Else
-                fillDays(txtDate.Text)
                 setMonthAndYear(txtDate.Text)
+                fillDays(txtDate.Text)
             End If
         Else
             strDate = objDateConv.ConvertGreg2Eth(Today.ToShortDateString)
-            fillDays(strDate)
             setMonthAndYear(strDate)
+            fillDays(strDate)
         End If
         hasFocus = Focus()
 
@@ -567,8 +567,6 @@ ColorToday:
             objParent.Controls.Remove(Me)
         Else
             bLeave = True
-            Top = lngOrginalTop
-            Left = lngOrginalLeft
         End If
     End Sub
 

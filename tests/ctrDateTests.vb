@@ -109,14 +109,27 @@ Public Class ctrDateTests
         Assert.Equal(New Point(Weekday(dtFirst, FirstDayOfWeek.Monday) - 1, 1), FindDay("1").Value)
         Assert.Equal(Color.Violet.ToArgb, CellColor(FindDay(strDay).Value))
         Assert.Equal(Color.Thistle.ToArgb, CellColor(FindDay(strToday(0)).Value))
+        ' Reopened after browsing to another month and year and leaving, it shows the box's month again.
+        CType(Part("cmdUp"), Button).PerformClick()
+        CType(Part("cmdNext"), Button).PerformClick()
+        txtOther.Focus()
+        Application.DoEvents()
+        OpenPicker()
+        Assert.Equal(strToday(2), Part("lblYear").Text)
+        Assert.Equal(New Point(Weekday(dtFirst, FirstDayOfWeek.Monday) - 1, 1), FindDay("1").Value)
+        Assert.Equal(Color.Violet.ToArgb, CellColor(FindDay(strDay).Value))
     End Sub
 
     <Fact>
     Public Sub OpenedPickerStaysInsideTheForm()
         grpHost.Location = New Point(250, 350)
+        Dim ctlOnForm As New ctrDate With {.Location = New Point(250, 390)}
+        frmHost.Controls.Add(ctlOnForm)
         ShowHost()
         OpenPicker()
         Assert.True(frmHost.ClientRectangle.Contains(ctl.Bounds), ctl.Bounds.ToString)
+        Raise(ctlOnForm.Controls.Find("txtDate", True)(0), "OnDoubleClick", EventArgs.Empty)
+        Assert.True(frmHost.ClientRectangle.Contains(ctlOnForm.Bounds), ctlOnForm.Bounds.ToString)
     End Sub
 
     <Fact>
@@ -134,6 +147,16 @@ Public Class ctrDateTests
         Assert.Equal({12, 2020, 5}, {cmbMonth.SelectedIndex, CInt(Part("lblYear").Text), DaysShown()})
         CType(Part("cmdDown"), Button).PerformClick()
         Assert.Equal({12, 2019, 6}, {cmbMonth.SelectedIndex, CInt(Part("lblYear").Text), DaysShown()})
+        ' Where short dates are day/month/year, too.
+        Dim ciHost As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            CType(Part("cmdUp"), Button).PerformClick()
+            Assert.Equal(5, DaysShown())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ciHost
+        End Try
+        CType(Part("cmdDown"), Button).PerformClick()
         cmbMonth.SelectedIndex = 1
         Dim dtFirst As Date = CDate(objConv.convertEth2Greg("1/2/2019"))
         Assert.Equal(New Point(Weekday(dtFirst, FirstDayOfWeek.Monday) - 1, 1), FindDay("1").Value)
