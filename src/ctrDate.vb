@@ -36,7 +36,6 @@ Public Class ctrDate
     Dim lngOrginalTop As Long
     Dim lngOrginalLeft As Long
     Dim bLeave As Boolean = True
-    Dim dt As Date
     Dim c As Control
     Dim bAlreadyParented As Boolean = True
     Enum LocalLangs
@@ -52,7 +51,7 @@ Public Class ctrDate
     Private ll As LocalLangs = LocalLangs.AMHARIC
     Private Sub fillHeader()
 
-        Dim a, b As Long
+        Dim a As Long
         For a = 0 To AxMSFlexGrid1.Rows - 1
             AxMSFlexGrid1.RowHeight(a) = 280
         Next a
@@ -255,7 +254,7 @@ Public Class ctrDate
 
         lngDaysInMnth = getDaysInMonth(lngmnth, strDate)
 
-        lngColIndx = CLng(lngStartDayIndex)
+        lngColIndx = lngStartDayIndex
         lngRowIndx = 1
         lngIndx = 1
         ' Folds the 8..13 results of getStartDay back into 1..7 before the first row is filled.
@@ -464,7 +463,7 @@ ColorToday:
     End Sub
 
     Private Sub txtDate_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDate.DoubleClick
-        Dim hasFocus As Boolean = Focus()
+        Focus()
         Dim strDate As String
         ' Already expanded, since the control is wider than the text box, so the double-click is
         ' ignored.
@@ -474,7 +473,7 @@ ColorToday:
         Else
             optAmharic.Checked = True
         End If
-        hasFocus = Focus()
+        Focus()
         ' Popup size in pixels. Leave and the click handlers shrink it back to the text box.
         Width = 195
         Height = 210
@@ -497,7 +496,7 @@ ColorToday:
             setMonthAndYear(strDate)
             fillDays(strDate)
         End If
-        hasFocus = Focus()
+        Focus()
 
     End Sub
 
@@ -619,8 +618,7 @@ ColorToday:
                 m_selectedEthValue = Value
                 m_selectedGregValue = objDateConv.convertEth2Greg(m_selectedEthValue)
                 If m_bGregMode Then
-                    dt = CDate(m_selectedGregValue)
-                    txtDate.Text = dt.ToShortDateString
+                    txtDate.Text = CDate(m_selectedGregValue).ToShortDateString
                 Else
                     txtDate.Text = m_selectedEthValue
                 End If
@@ -641,8 +639,7 @@ ColorToday:
                 m_selectedGregValue = Value
                 m_selectedEthValue = objDateConv.ConvertGreg2Eth(m_selectedGregValue)
                 If m_bGregMode Then
-                    dt = CDate(m_selectedGregValue)
-                    txtDate.Text = dt.ToShortDateString
+                    txtDate.Text = CDate(m_selectedGregValue).ToShortDateString
                 Else
                     txtDate.Text = m_selectedEthValue
                 End If
@@ -690,8 +687,7 @@ ColorToday:
 
         ' Both the empty string and the "1/1/1900" marker show as an empty box.
         If m_selectedGregValue <> "" And m_selectedGregValue <> "1/1/1900" Then
-            dt = CDate(m_selectedGregValue)
-            txtDate.Text = dt.ToShortDateString
+            txtDate.Text = CDate(m_selectedGregValue).ToShortDateString
         Else
             txtDate.Text = ""
         End If
