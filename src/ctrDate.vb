@@ -126,7 +126,7 @@ Public Class ctrDate
     End Sub
 
 
-    Private Function addMonthNames()
+    Private Sub addMonthNames()
         cmbmonthsamh.Items.Clear()
 
         If ll = LocalLangs.OROMIFA Then
@@ -160,7 +160,7 @@ Public Class ctrDate
             cmbmonthsamh.Items.Add("’Nc@")
             cmbmonthsamh.Items.Add("äÑ<T@")
         End If
-    End Function
+    End Sub
     Private Function getDayName(ByVal longdate As String) As String
         Dim a As Long
         ' The longdate must contain a comma, or Mid gets length -1 and throws.
