@@ -208,14 +208,14 @@ Public Class ctrDate
         getDaysInMonth = 30
     End Function
     Private Function getStartDay(ByVal strDate As String, ByVal lngWeekDay As Long) As Long
-        Dim lngmnth As Long
+        Dim lngOffset As Long
         ' Worked example with a Monday-first grid: day 1 on a Sunday (weekday 1) gives 1-0=1, 1
         ' Mod 7=1, 8-1=7, the last column. Day 1 on a Tuesday (weekday 3) gives -1, and VB Mod
         ' keeps the sign, so -1 Mod 7=-1 and 8+1=9. fillDays turns 9 into column 2. The result
         ' runs from 1 to 13.
-        lngmnth = getDayPart(strDate) - (lngWeekDay - 1)
-        lngmnth = lngmnth Mod 7
-        getStartDay = 7 - lngmnth + 1
+        lngOffset = getDayPart(strDate) - (lngWeekDay - 1)
+        lngOffset = lngOffset Mod 7
+        getStartDay = 7 - lngOffset + 1
     End Function
     Private Function getDayPart(ByVal strDate As String) As Object
         Dim a As Long
@@ -380,7 +380,7 @@ ColorToday:
             AxMSFlexGrid1.RowHeight(lngRw) = 280
         Next
     End Sub
-    Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ctrDate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strDate As String
         ' fillHeader also fills the month combo, which must have items before setMonthAndYear sets
         ' SelectedIndex.
@@ -446,7 +446,7 @@ ColorToday:
     Private Sub AxMSFlexGrid1_DblClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxMSFlexGrid1.DblClick
     End Sub
 
-    Private Sub UserControl1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Leave
+    Private Sub ctrDate_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Leave
         ' A false bLeave skips this one collapse, and bLeave is re-armed at the end.
         If bLeave Then
             Width = txtDate.Width
@@ -527,14 +527,14 @@ ColorToday:
     End Sub
 
     Private Sub setVisibility()
-        Dim i, j As Long
+        Dim lngTop, lngLeft As Long
         Dim rect As Rectangle
 
         bAlreadyParented = False
         lngOrginalTop = Top
-        i = lngOrginalTop
+        lngTop = lngOrginalTop
         lngOrginalLeft = Left
-        j = lngOrginalLeft
+        lngLeft = lngOrginalLeft
 
         objSelf = Me
         objParent = Parent
@@ -546,14 +546,14 @@ ColorToday:
             ' not collapse the popup at once.
             bLeave = False
             If Not ((objSelf.Parent.Parent Is Nothing) Or isMDI(objSelf.Parent.Parent)) Then
-                i = objSelf.Parent.Top + i
-                j = objSelf.Parent.Left + j
+                lngTop = objSelf.Parent.Top + lngTop
+                lngLeft = objSelf.Parent.Left + lngLeft
             End If
             objSelf = objSelf.Parent
         Loop
 
-        Top = i
-        Left = j
+        Top = lngTop
+        Left = lngLeft
         Parent = objSelf
         BringToFront()
         rect = System.Windows.Forms.Screen.PrimaryScreen.Bounds
